@@ -129,18 +129,15 @@ Partial Class admin_passwords_nestedpasswordlists
 
         Dim nodeValue As String = ""
 
-        ' Split by "/": a path "A/B/C" gives 3 parts, so the loop runs twice and climbs from C to
-        ' A.
-        Dim pathArray() As String = currentSelectedNode.FullPath.Split("/")
         Dim parentNode As RadTreeNode
         parentNode = RadTreeView1.FindNodeByValue(Session("PasswordListID"))
 
         If parentNode.ParentNode IsNot Nothing Then
             ' After the loop, nodeValue holds the value of the current list's top-level ancestor.
-            For i As Integer = pathArray.Count - 2 To 0 Step -1
+            Do While currentSelectedNode.ParentNode IsNot Nothing
                 currentSelectedNode = RadTreeView1.FindNodeByValue(currentSelectedNode.ParentNode.Value)
                 nodeValue = currentSelectedNode.Value
-            Next
+            Loop
         Else
             nodeValue = parentNode.Value
         End If
