@@ -13,10 +13,11 @@ runuser -u postgres -- psql -q -c "DROP DATABASE IF EXISTS passwords WITH (FORCE
 export PGPASSWORD=web
 psql -q -h 127.0.0.1 -U web passwords -f src/schema.sql
 dotnet build src/App.vbproj
-fastcgi-mono-server4 /applications=/:"$PWD/src" /socket=tcp:127.0.0.1:9000 &
+fastcgi-mono-server4 /applications=/:"$PWD/src" /socket=tcp:127.0.0.1:9000 > /tmp/site-mono.log 2>&1 &
 nginx -c "$PWD/nginx.conf"
 for i in $(seq 60); do curl -sf -o /dev/null http://127.0.0.1:8080/signin.axd && break; sleep 1; done
 if [ "$1" = test ]; then
+    trap 'pkill -f fastcgi-mono-server4; nginx -c "$PWD/nginx.conf" -s stop' EXIT
     psql -q -h 127.0.0.1 -U web passwords -f tests/data.sql
     dotnet test tests
 else
