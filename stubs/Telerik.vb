@@ -101,12 +101,6 @@ Namespace Telerik.Web.UI
             End Set
         End Property
 
-        Public ReadOnly Property FullPath As String
-            Get
-                Return If(ParentNode Is Nothing, Text, ParentNode.FullPath & "/" & Text)
-            End Get
-        End Property
-
         Public Sub Remove()
             Call If(ParentNode Is Nothing, Tree.Nodes, ParentNode.Nodes).Remove(Me)
         End Sub
