@@ -19,6 +19,7 @@ Public Class NestedPasswordListsTests
 
         Assert.Contains("<img src=""/images/nav-osc.png"" /><span>Passwords Home</span>", html)
         Assert.Contains("<img src=""/images/folder_i.png"" /><span>Infra</span>", html)
+        Assert.Contains("<img src=""/images/folder_i.png"" /><span>Servers/VMs</span>", html)
         Assert.Contains("<li class=""selected"" title=""Root accounts""><img src=""/images/LookupImages/server.png"" /><span>Linux &lt;b&gt;root&lt;/b&gt;</span>", html)
         Assert.Contains("<img src=""/images/bullet_key.png"" /><span>Switches</span>", html)
         Assert.Single(html.Split("class=""selected""").Skip(1))
