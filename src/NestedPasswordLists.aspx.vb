@@ -37,11 +37,9 @@ Partial Class admin_passwords_nestedpasswordlists
     ''' </summary>
     Public Sub BindTreeViewToDataSet(treeView As RadTreeView, intPasswordListID As Integer)
 
-        Dim found As Boolean = False
         Dim indexCount As Integer
 
-        Dim dt As New DataTable
-        dt = QueryNestedPasswordLists_Admin(intPasswordListID)
+        Dim dt As DataTable = QueryNestedPasswordLists_Admin(intPasswordListID)
 
         Dim dataList As New List(Of SiteDataItem)()
         ' Root with ID 0; rows with no usable parent hang under ID 0, and the lookup of value "0"
