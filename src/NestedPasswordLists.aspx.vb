@@ -99,24 +99,24 @@ Partial Class admin_passwords_nestedpasswordlists
         ' loop through DataTable Rows, set each node's tooltip and image, expand it and select the current list's node
         For Each dr As DataRow In dt.Rows
 
-            rootNode = treeView.FindNodeByValue(dr("PasswordListID"))
-            rootNode.ToolTip = dr("Description").ToString()
+            Dim listNode As RadTreeNode = treeView.FindNodeByValue(dr("PasswordListID"))
+            listNode.ToolTip = dr("Description").ToString()
 
             If dr("Folder").ToString() = "True" Then
-                rootNode.ImageUrl = "~/images/folder_i.png"
+                listNode.ImageUrl = "~/images/folder_i.png"
             Else
                 If dr("ImageFileName").ToString() <> "" Then
-                    rootNode.ImageUrl = "~/images/LookupImages/" & dr("ImageFileName").ToString()
+                    listNode.ImageUrl = "~/images/LookupImages/" & dr("ImageFileName").ToString()
                 Else
-                    rootNode.ImageUrl = "~/images/bullet_key.png"
+                    listNode.ImageUrl = "~/images/bullet_key.png"
                 End If
             End If
 
-            rootNode.Expanded = True
+            listNode.Expanded = True
 
             ' Select current Node
             If dr("PasswordListID") = Session("PasswordListID") Then
-                rootNode.Selected = True
+                listNode.Selected = True
             End If
 
         Next
