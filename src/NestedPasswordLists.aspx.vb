@@ -127,17 +127,14 @@ Partial Class admin_passwords_nestedpasswordlists
 
         Dim nodeValue As String = ""
 
-        Dim parentNode As RadTreeNode
-        parentNode = RadTreeView1.FindNodeByValue(Session("PasswordListID"))
-
-        If parentNode.ParentNode IsNot Nothing Then
+        If currentSelectedNode.ParentNode IsNot Nothing Then
             ' After the loop, nodeValue holds the value of the current list's top-level ancestor.
             Do While currentSelectedNode.ParentNode IsNot Nothing
                 currentSelectedNode = RadTreeView1.FindNodeByValue(currentSelectedNode.ParentNode.Value)
                 nodeValue = currentSelectedNode.Value
             Loop
         Else
-            nodeValue = parentNode.Value
+            nodeValue = currentSelectedNode.Value
         End If
 
 
